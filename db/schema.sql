@@ -31,3 +31,23 @@ GRANT ALL ON alvovan.* TO 'helpdesk'@'localhost', 'helpdesk'@'127.0.0.1';
 GRANT ALL ON bankho.* TO 'helpdesk'@'localhost', 'helpdesk'@'127.0.0.1';
 GRANT ALL ON branch1.* TO 'helpdesk'@'localhost', 'helpdesk'@'127.0.0.1';
 GRANT ALL ON branch2.* TO 'helpdesk'@'localhost', 'helpdesk'@'127.0.0.1';
+
+-- The transfers that the page records: IntraBank ones in the chosen branch's database, InterBank
+-- ones in the page's own.
+CREATE TABLE IF NOT EXISTS branch1.b_IntraBankTransfer (
+    TransferId INT AUTO_INCREMENT PRIMARY KEY,
+    FromAccountNumber VARCHAR(15) NOT NULL,
+    ToAccountId INT NOT NULL,
+    Amount DECIMAL(15,2) NOT NULL,
+    Remarks VARCHAR(255)
+);
+CREATE TABLE IF NOT EXISTS branch2.b_IntraBankTransfer LIKE branch1.b_IntraBankTransfer;
+CREATE TABLE IF NOT EXISTS alvovan.b_InterBankTransfer (
+    TransferId INT AUTO_INCREMENT PRIMARY KEY,
+    FromAccountNumber VARCHAR(15) NOT NULL,
+    ToAccountNumber VARCHAR(15) NOT NULL,
+    BankName VARCHAR(100) NOT NULL,
+    IFSCCode CHAR(11) NOT NULL,
+    Amount DECIMAL(15,2) NOT NULL,
+    Remarks VARCHAR(255)
+);

@@ -84,7 +84,7 @@ Public Class MoneyTransfer
             If dsBranches IsNot Nothing Then
                 uxBranch.DataSource = dsBranches.Tables(0)
                 uxBranch.DataBind()
-                Session("BranchConnectionStrings") = dsBranches.Tables(1)
+                Session("BranchConnectionStrings") = dsBranches
             End If
 
         Catch ex As Exception
@@ -112,7 +112,7 @@ Public Class MoneyTransfer
         End Try
     End Sub
 
-    Protected Sub uxSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxSave.Click
+    Protected Sub uxSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxSave.Click, uxSaveInter.Click
         Try
             SaveRecord()
             ' The success message shows only if SaveRecord returns without throwing. On failure,
@@ -126,10 +126,18 @@ Public Class MoneyTransfer
     End Sub
 
     Private Sub SaveRecord()
+        Dim options As New AdDataAccessOptions
         Try
-
-
-
+            ' An IntraBank transfer goes to the database of the chosen branch, an InterBank one to the
+            ' page's own, which ConfigManager names.
+            If uxMultiview.GetActiveView Is uxViewIntrabank Then
+                options.ConnectionInfo = New AdConnectionInfo(GetConnectionStringNm())
+                AdDataAccessComponent.ExecuteNonQuery("INSERT INTO b_IntraBankTransfer (FromAccountNumber, ToAccountId, Amount, Remarks) VALUES (@FromAccountNumber, @ToAccountId, @Amount, @Remarks)",
+                    New Dictionary(Of String, Object) From {{"@FromAccountNumber", uxAccountNumber.Text}, {"@ToAccountId", uxBenAccNo.SelectedValue}, {"@Amount", uxAmount.Text}, {"@Remarks", uxRemarks.Text}}, options)
+            Else
+                AdDataAccessComponent.ExecuteNonQuery("INSERT INTO b_InterBankTransfer (FromAccountNumber, ToAccountNumber, BankName, IFSCCode, Amount, Remarks) VALUES (@FromAccountNumber, @ToAccountNumber, @BankName, @IFSCCode, @Amount, @Remarks)",
+                    New Dictionary(Of String, Object) From {{"@FromAccountNumber", uxInterAccNo.Text}, {"@ToAccountNumber", uxInterBenAccNo.Text}, {"@BankName", uxBank.SelectedValue}, {"@IFSCCode", uxIfscCode.Text}, {"@Amount", uxInterAmount.Text}, {"@Remarks", uxInterRemark.Text}}, options)
+            End If
         Catch ex As Exception
             Throw ex
         End Try
@@ -156,7 +164,7 @@ Public Class MoneyTransfer
         End Try
     End Sub
 
-    Protected Sub uxCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxCancel.Click
+    Protected Sub uxCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxCancel.Click, uxCancelInter.Click
         Try
             Clear()
         Catch ex As Exception

@@ -22,6 +22,19 @@ Namespace Pelravia
             End Using
             Return result
         End Function
+
+        ''' <summary>Runs one statement with its parameters on the connection that the options name, or on
+        ''' ConfigManager's when they name none; returns the number of rows it changed.</summary>
+        Public Shared Function ExecuteNonQuery(ByVal sql As String, ByVal parameters As IDictionary(Of String, Object), ByVal options As AdDataAccessOptions) As Integer
+            Dim name As String = If(options.ConnectionInfo?.ConnectionStringName, Practices.EnterpriseLibrary.Data.ConfigManager.ConnectionStringName)
+            Using connection As New MySqlConnection(ConfigurationManager.ConnectionStrings(name).ConnectionString), command As New MySqlCommand(sql, connection)
+                For Each parameter As KeyValuePair(Of String, Object) In parameters
+                    command.Parameters.AddWithValue(parameter.Key, parameter.Value)
+                Next
+                connection.Open()
+                Return command.ExecuteNonQuery()
+            End Using
+        End Function
     End Class
 
     Public Class AdDataAccessOptions
