@@ -114,10 +114,10 @@
                         <td class="bold">
                             Amount:
                             <asp:RequiredFieldValidator ID="uxReqAmount" ControlToValidate="uxAmount" ErrorMessage="*"
-                                onKeyPress="return MaskMoney(event);" runat="server"></asp:RequiredFieldValidator>
+                                runat="server"></asp:RequiredFieldValidator>
                         </td>
                         <td>
-                            <asp:TextBox ID="uxAmount" runat="server" MaxLength="15" Width="300px"></asp:TextBox>
+                            <asp:TextBox ID="uxAmount" onKeyPress="return MaskMoney(event);" runat="server" MaxLength="15" Width="300px"></asp:TextBox>
                         </td>
                     </tr>
                     <tr class="bg1">

@@ -234,9 +234,8 @@ Public Class MoneyTransfer
             Dim dsclone As DataSet = dsaccounts.Copy
             Dim i As Integer = 0
             i = dsclone.Tables(1).Rows.Count - 1
-            ' The walk goes backwards and stops at index 1, so row 0 is always kept. With 5 rows,
-            ' indices 4 to 1 are checked.
-            While i >= 1
+            ' The walk goes backwards down to row 0, so every row is checked.
+            While i >= 0
                 ' Deleted rows stay in the table but drop out of the view used by DataBind.
                 If dsclone.Tables(1).Rows(i).Item(1) <> 78 Then dsclone.Tables(1).Rows(i).Delete()
                 i -= 1

@@ -356,7 +356,6 @@ Namespace ASP
             uxReqAmount = validator
             validator.ApplyStyleSheetSkin(Me)
             validator.ID = "uxReqAmount"
-            DirectCast(validator, IAttributeAccessor).SetAttribute("onKeyPress", "return MaskMoney(event);")
             validator.ControlToValidate = "uxAmount"
             validator.ErrorMessage = "*"
             Return validator
@@ -368,6 +367,7 @@ Namespace ASP
             uxAmount = textBox
             textBox.ApplyStyleSheetSkin(Me)
             textBox.ID = "uxAmount"
+            DirectCast(textBox, IAttributeAccessor).SetAttribute("onKeyPress", "return MaskMoney(event);")
             textBox.Width = New Unit(300.0R, UnitType.Pixel)
             textBox.MaxLength = 15
             Return textBox
