@@ -66,7 +66,7 @@ Public Class MoneyTransfer
                 ' Both calls need Session("HelpDesk_AccountList") to hold a DataSet. If it is
                 ' missing, the exception reaches the message box below.
                 SetAccountNumber()
-                BinBenAcc()
+                BindBenAcc()
 
             End If
         Catch ex As Exception
@@ -76,7 +76,6 @@ Public Class MoneyTransfer
 
     Private Sub BindBranches()
         Dim dsBranches As DataSet
-        Dim options As New AdDataAccessOptions
         Try
             ' This one batch returns two tables: branch names in Tables(0) and each branch's
             ' connection string name in Tables(1).
@@ -210,10 +209,8 @@ Public Class MoneyTransfer
 
     Private Sub BindBank()
         Dim dsbank As DataSet
-        Dim options As New AdDataAccessOptions
 
         Try
-            options.ConnectionInfo = New AdConnectionInfo("BankHoConnectionString")
             ' Bank names come from the BankHoConnectionString database, not from a branch
             ' connection, distinct and sorted.
             dsbank = AdDataAccessComponent.Select("SELECT DISTINCT BankName FROM g_IFSCcode ORDER BY Bankname", "BankHoConnectionString")
@@ -226,14 +223,13 @@ Public Class MoneyTransfer
 
     End Sub
 
-    Private Sub BinBenAcc()
+    Private Sub BindBenAcc()
         Try
             Dim dsaccounts As DataSet = CType(Session("HelpDesk_AccountList"), DataSet)
             ' Rows are deleted from a copy so the DataSet in session stays whole for
             ' SetAccountNumber.
             Dim dsclone As DataSet = dsaccounts.Copy
-            Dim i As Integer = 0
-            i = dsclone.Tables(1).Rows.Count - 1
+            Dim i As Integer = dsclone.Tables(1).Rows.Count - 1
             ' The walk goes backwards down to row 0, so every row is checked.
             While i >= 0
                 ' Deleted rows stay in the table but drop out of the view used by DataBind.
